@@ -50,7 +50,7 @@ Public Class MainForm
             ' Shared data moves under the system drive's Users folder only when the install is on
             ' that drive and the OS major version is exactly 6; Substring(0, 3) gives e.g. "C:\".
             ' The drive-letter test is case-sensitive.
-            If ThunderPath.Substring(0, 1) = System.Environment.SystemDirectory.Substring(0, 1) And Environment.OSVersion.Version.Major = 6 Then
+            If ThunderPath.Substring(0, 1) = Mid(System.Environment.SystemDirectory, 1, 1) And Environment.OSVersion.Version.Major = 6 Then
                 AddinsPath = System.Environment.SystemDirectory.Substring(0, 3) & "Users\All Users\Thunder Network\Thunder\Addins\"
                 DataPath = System.Environment.SystemDirectory.Substring(0, 3) & "Users\All Users\Thunder Network\Thunder\Data\"
                 ProfilesPath = System.Environment.SystemDirectory.Substring(0, 3) & "Users\Public\Documents\Thunder Network\Thunder\Profiles\"
