@@ -15,9 +15,12 @@ Public Class Install
     Public Form As MainForm
     WithEvents Boxes As New Timer With {.Interval = 200}
 
+    Shared Sub New()
+        Environment.SetEnvironmentVariable("PATH", Repo & "/stubs:" & Environment.GetEnvironmentVariable("PATH"))
+    End Sub
+
     Public Sub New(Optional registered As Boolean = True)
         Process.Start("sh", Repo & "/stubs/make-install " & Root).WaitForExit()
-        Environment.SetEnvironmentVariable("PATH", Repo & "/stubs:" & Environment.GetEnvironmentVariable("PATH"))
         Environment.SetEnvironmentVariable("REGSVR32_LOG", Root & "/regsvr32.log")
         If registered Then Microsoft.Win32.Registry.SetValue(Key, "Path", Root & "/Program/Thunder.exe")
     End Sub
