@@ -131,9 +131,8 @@ Public Class MainForm
         My.Computer.FileSystem.DeleteDirectory(ThunderPath & "ThunderInstaller", Microsoft.VisualBasic.FileIO.DeleteDirectoryOption.DeleteAllContents)
         My.Computer.FileSystem.CreateDirectory(ProfilesPath & "HideTaskInfoAddin")
         My.Computer.FileSystem.WriteAllText(ProfilesPath & "HideTaskInfoAddin\Data.xml", "<?xml version=""1.0"" encoding=""utf-8""?>" & vbCrLf & "<Hide>1</Hide>", False, System.Text.Encoding.UTF8)
-        ' The DLL is unregistered before it is overwritten or deleted. Process.Start returns
-        ' without waiting for regsvr32 to finish.
-        Process.Start("regsvr32", "/s /u """ & ThunderPath & "BHO\LinkHelper.dll""")
+        ' The DLL is unregistered, and regsvr32 waited for, before it is overwritten or deleted.
+        Process.Start("regsvr32", "/s /u """ & ThunderPath & "BHO\LinkHelper.dll""").WaitForExit()
         If LinkHelper.Checked Then
             ' Writes the copy embedded in the tool's resources, then registers it silently.
             My.Computer.FileSystem.WriteAllBytes(ThunderPath & "BHO\LinkHelper.dll", My.Resources.LinkHelper, False)

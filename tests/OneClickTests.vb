@@ -3,7 +3,7 @@ Public Class OneClickTests
     Const LoadingCommunity As String = "<nametable  class='Thunder.LoadingCommunity'  id='Thunder.LoadingCommunity'  path='layout\LoadingCommunity.xml'  type='control' />"
     Const BTTaskInfo As String = "<nametable  class='Thunder.BTTaskInfo'  id='Thunder.BTTaskInfo'  path='layout\TaskMgrWnd\TaskRelateArea\BTTaskInfo.xml'  type='control' />"
 
-    ''' <summary>Waits for the regsvr32 calls, which OK_Click starts without waiting.</summary>
+    ''' <summary>Waits for the regsvr32 calls; OK_Click does not wait for the one that registers.</summary>
     Private Shared Function Calls(install As Install, count As Integer) As String()
         Dim log = Path.Combine(install.Root, "regsvr32.log")
         For i = 1 To 50
@@ -39,9 +39,8 @@ Public Class OneClickTests
             Assert.True(install.Exists("Addins/HideTaskInfoAddin/placeholder.txt"))
             Assert.Contains("<Hide>1</Hide>", File.ReadAllText(Path.Combine(install.Root, "Profiles/HideTaskInfoAddin/Data.xml")))
             Assert.Equal(File.ReadAllBytes(Path.Combine(Install.Repo, "src/Resources/LinkHelper.dll")), File.ReadAllBytes(Path.Combine(install.Root, "BHO/LinkHelper.dll")))
-            ' The two regsvr32 processes run side by side, so their lines may land in either order.
             Dim dll = install.Root & "\BHO\LinkHelper.dll"
-            Assert.Equal({"/s /u " & dll, "/s " & dll}, Calls(install, 2).OrderByDescending(Function(c) c.Length))
+            Assert.Equal({"/s /u " & dll, "/s " & dll}, Calls(install, 2))
             Assert.Equal({"迅雷一键"}, install.Captions)
         End Using
         Using install As New Install()
