@@ -207,7 +207,7 @@ Public Class MainForm
         On Error Resume Next
         ' Removes the entire shared Data folder, not only cache files.
         My.Computer.FileSystem.DeleteDirectory(DataPath, Microsoft.VisualBasic.FileIO.DeleteDirectoryOption.DeleteAllContents)
-        My.Computer.FileSystem.DeleteDirectory(System.Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData) & "\Temp\Thunder Network", Microsoft.VisualBasic.FileIO.DeleteDirectoryOption.DeleteAllContents)
+        My.Computer.FileSystem.DeleteDirectory(Path.GetTempPath() & "Thunder Network", Microsoft.VisualBasic.FileIO.DeleteDirectoryOption.DeleteAllContents)
         MessageBox.Show("已成功完成!", "缓存清理")
     End Sub
 

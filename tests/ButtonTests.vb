@@ -61,7 +61,7 @@ Public Class ButtonTests
 
     <Fact>
     Public Sub ClearRemovesDataAndTemp()
-        Dim temp = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData), "Temp/Thunder Network")
+        Dim temp = Path.Combine(Path.GetTempPath(), "Thunder Network")
         Directory.CreateDirectory(temp)
         Using install As New Install()
             install.Show()
