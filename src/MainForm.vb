@@ -16,16 +16,16 @@ Public Class MainForm
         e.Graphics.DrawString("迅雷一键", MyBase.Font, Brushes.DarkBlue, 5.0!, 50.0!)
         ' The brush spans x 0–357, but the rectangle starts at 56, so the fade is measured from
         ' the form's left edge.
-        e.Graphics.FillRectangle(New LinearGradientBrush(New Point(0, 0), New Point(357, 0), Color.LightSkyBlue, Color.Transparent), New Rectangle(56, 58, 300, 1))
+        Using B As New LinearGradientBrush(New Point(0, 0), New Point(357, 0), Color.LightSkyBlue, Color.Transparent) : e.Graphics.FillRectangle(B, New Rectangle(56, 58, 300, 1)) : End Using
         e.Graphics.DrawString("组件清理", MyBase.Font, Brushes.DarkBlue, 5.0!, 125.0!)
-        e.Graphics.FillRectangle(New LinearGradientBrush(New Point(0, 0), New Point(357, 0), Color.LightSkyBlue, Color.Transparent), New Rectangle(56, 133, 300, 1))
+        Using B As New LinearGradientBrush(New Point(0, 0), New Point(357, 0), Color.LightSkyBlue, Color.Transparent) : e.Graphics.FillRectangle(B, New Rectangle(56, 133, 300, 1)) : End Using
         e.Graphics.DrawString("插件管理", MyBase.Font, Brushes.DarkBlue, 5.0!, 180.0!)
-        e.Graphics.FillRectangle(New LinearGradientBrush(New Point(0, 0), New Point(357, 0), Color.LightSkyBlue, Color.Transparent), New Rectangle(56, 188, 300, 1))
-        e.Graphics.FillRectangle(New LinearGradientBrush(New Point(0, 0), New Point(300, 0), Color.Transparent, Color.DodgerBlue), New Rectangle(0, 285, 150, 1)) '左边变色
-        e.Graphics.FillRectangle(New LinearGradientBrush(New Point(0, 0), New Point(300, 0), Color.DodgerBlue, Color.Transparent), New Rectangle(150, 285, 150, 1)) '右边变色
+        Using B As New LinearGradientBrush(New Point(0, 0), New Point(357, 0), Color.LightSkyBlue, Color.Transparent) : e.Graphics.FillRectangle(B, New Rectangle(56, 188, 300, 1)) : End Using
+        Using B As New LinearGradientBrush(New Point(0, 0), New Point(300, 0), Color.Transparent, Color.DodgerBlue) : e.Graphics.FillRectangle(B, New Rectangle(0, 285, 150, 1)) : End Using '左边变色
+        Using B As New LinearGradientBrush(New Point(0, 0), New Point(300, 0), Color.DodgerBlue, Color.Transparent) : e.Graphics.FillRectangle(B, New Rectangle(150, 285, 150, 1)) : End Using '右边变色
         ' This grey strip fills y 320–347, the area behind VersionLabel and PathLabel, down to the
         ' client height of 347.
-        e.Graphics.FillRectangle(New SolidBrush(Color.FromArgb(240, 240, 240)), New Rectangle(0, 320, 357, 27))
+        Using B As New SolidBrush(Color.FromArgb(240, 240, 240)) : e.Graphics.FillRectangle(B, New Rectangle(0, 320, 357, 27)) : End Using
         e.Graphics.DrawLine(Pens.LightGray, New Point(0, 320), New Point(350, 320)) '画底下的横线
     End Sub
 
