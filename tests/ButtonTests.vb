@@ -1,39 +1,32 @@
 Public Class ButtonTests
 
-    <Fact>
-    Public Sub DoctorRemovesTheDoctor()
+    ''' <summary>Clicks a component's button; its files go, the button is disabled and its box shown.</summary>
+    Private Shared Sub AssertRemoves(button As String, caption As String, ParamArray gone As String())
         Using install As New Install()
             install.Show()
-            install.Click("Doctor")
-            Assert.False(install.Exists("Addins/DoctorAddin") OrElse install.Exists("XLDoctor") OrElse install.Exists("Addins/addins_cache.xml"))
-            Assert.False(install.Form.Controls("Doctor").Enabled)
-            Assert.Equal({"迅雷医生"}, install.Captions)
+            install.Click(button)
+            For Each name In gone
+                Assert.False(install.Exists(name), name)
+            Next
+            Assert.False(install.Form.Controls(button).Enabled)
+            Assert.Equal({caption}, install.Captions)
         End Using
+    End Sub
+
+    <Fact>
+    Public Sub DoctorRemovesTheDoctor()
+        AssertRemoves("Doctor", "迅雷医生", "Addins/DoctorAddin", "XLDoctor", "Addins/addins_cache.xml")
     End Sub
 
     <Fact>
     Public Sub KanKanRemovesThePlayer()
-        Using install As New Install()
-            install.Show()
-            install.Click("KanKan")
-            For Each gone In {"Addins/minixmp", "Addins/Kankan", "Addins/KankanAddin", "minixmp", "Program/XmpIcon", "Program/kankan.ico", "Program/Xmp.exe", "Program/xmp.ini",
-                              "Program/XmpAddins.dll", "Program/XmpPlayer.dll", "Program/XmpPlaylistMgr.dll", "Program/XmpSubtitle.dll", "Program/XmpUtility.dll", "Addins/addins_cache.xml"}
-                Assert.False(install.Exists(gone), gone)
-            Next
-            Assert.False(install.Form.Controls("KanKan").Enabled)
-            Assert.Equal({"迅雷看看"}, install.Captions)
-        End Using
+        AssertRemoves("KanKan", "迅雷看看", "Addins/minixmp", "Addins/Kankan", "Addins/KankanAddin", "minixmp", "Program/XmpIcon", "Program/kankan.ico", "Program/Xmp.exe", "Program/xmp.ini",
+                      "Program/XmpAddins.dll", "Program/XmpPlayer.dll", "Program/XmpPlaylistMgr.dll", "Program/XmpSubtitle.dll", "Program/XmpUtility.dll", "Addins/addins_cache.xml")
     End Sub
 
     <Fact>
     Public Sub PluginRemovesThePlatformAndFailsWhenItIsGone()
-        Using install As New Install()
-            install.Show()
-            install.Click("Plugin")
-            Assert.False(install.Exists("Xar/PluginPlatform"))
-            Assert.False(install.Form.Controls("Plugin").Enabled)
-            Assert.Equal({"迅雷应用"}, install.Captions)
-        End Using
+        AssertRemoves("Plugin", "迅雷应用", "Xar/PluginPlatform")
         Using install As New Install()
             install.Show()
             Directory.Delete(Path.Combine(install.Root, "Xar/PluginPlatform"), True)
