@@ -109,20 +109,20 @@ Public Class MainForm
         If My.Computer.FileSystem.FileExists(Application.StartupPath & "\ThunderUI.zip") Then My.Computer.FileSystem.CopyFile(Application.StartupPath & "\ThunderUI.zip", ThunderPath & "Xar\Thunder\res\default.zip", True)
         ' Replacing with Nothing removes the two entries, but only on an exact match, including
         ' the double spaces. Any difference leaves the file unchanged.
-        Dim F As String = My.Computer.FileSystem.ReadAllText(ThunderPath & "Xar\Thunder\nametable.cfg").Replace("<nametable  class='Thunder.LoadingCommunity'  id='Thunder.LoadingCommunity'  path='layout\LoadingCommunity.xml'  type='control' />", Nothing).Replace("<nametable  class='Thunder.BTTaskInfo'  id='Thunder.BTTaskInfo'  path='layout\TaskMgrWnd\TaskRelateArea\BTTaskInfo.xml'  type='control' />", Nothing)
-        My.Computer.FileSystem.WriteAllText(ThunderPath & "Xar\Thunder\nametable.cfg", F, False)
+        Dim NameTable As String = My.Computer.FileSystem.ReadAllText(ThunderPath & "Xar\Thunder\nametable.cfg").Replace("<nametable  class='Thunder.LoadingCommunity'  id='Thunder.LoadingCommunity'  path='layout\LoadingCommunity.xml'  type='control' />", Nothing).Replace("<nametable  class='Thunder.BTTaskInfo'  id='Thunder.BTTaskInfo'  path='layout\TaskMgrWnd\TaskRelateArea\BTTaskInfo.xml'  type='control' />", Nothing)
+        My.Computer.FileSystem.WriteAllText(ThunderPath & "Xar\Thunder\nametable.cfg", NameTable, False)
         My.Computer.FileSystem.DeleteDirectory(ThunderPath & "Data\MediaInfoAddin", Microsoft.VisualBasic.FileIO.DeleteDirectoryOption.DeleteAllContents)
         ' The whole exe is patched in memory at fixed offsets. The first loop clears 9 bytes
         ' (798416–798424 inclusive); the second clears every other byte from 798544 to 798654,
         ' which is 56 bytes. If the file is shorter, the out-of-range writes are skipped.
-        Dim Temp As Byte() = My.Computer.FileSystem.ReadAllBytes(ThunderPath & "Program\Thunder.exe")
+        Dim ExeBytes As Byte() = My.Computer.FileSystem.ReadAllBytes(ThunderPath & "Program\Thunder.exe")
         For i As Integer = 798416 To 798424
-            Temp(i) = 0
+            ExeBytes(i) = 0
         Next
         For i As Integer = 798544 To 798654 Step 2
-            Temp(i) = 0
+            ExeBytes(i) = 0
         Next
-        My.Computer.FileSystem.WriteAllBytes(ThunderPath & "Program\Thunder.exe", Temp, False)
+        My.Computer.FileSystem.WriteAllBytes(ThunderPath & "Program\Thunder.exe", ExeBytes, False)
         My.Computer.FileSystem.DeleteFile(ThunderPath & "Program\XLFlashGameSetup.exe")
         My.Computer.FileSystem.DeleteFile(ThunderPath & "Program\ThunderLiveUD.exe")
         My.Computer.FileSystem.DeleteFile(ThunderPath & "Program\MiniXmpInstall.exe")
