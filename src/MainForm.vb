@@ -29,7 +29,7 @@ Public Class MainForm
         e.Graphics.DrawLine(Pens.LightGray, New Point(0, 320), New Point(350, 320)) '画底下的横线
     End Sub
 
-    Private Sub MainForm_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyClass.Load
+    Private Sub MainForm_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         ' Every change below rewrites or deletes files in the install folder, so the form only
         ' sets itself up while no process named "Thunder" is running.
         If Process.GetProcessesByName("Thunder").Length = 0 Then
